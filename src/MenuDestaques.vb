@@ -238,7 +238,7 @@ Public Class MenuDestaques
     ''' "APB_contentorMensagem1 ", and the new control is named "APB_contentorMensagem1". A name
     ''' that already contains spaces would therefore change.
     ''' </summary>
-    Private Sub RefreshEditor(original As EditorAspxBox, container As GroupBox)
+    Private Sub RefreshEditor(ByRef original As EditorAspxBox, container As GroupBox)
         Dim page As New EditorAspxBox
         page.Anchor = original.Anchor
         page.Location = original.Location
