@@ -12,7 +12,8 @@ Imports Npgsql
 ''' </summary>
 Friend Module Pedido
     Friend ReadOnly Cnn As String = ConfigurationManager.ConnectionStrings("cnnIdent").ConnectionString
-    Friend ReadOnly Chave As String = MenuDestaquesVM.GeraChave(2026, "Testes")
+    Friend ReadOnly Chave As String = MenuDestaquesVM.GeraChave(CInt(ConfigurationManager.AppSettings("AnoLetivo")),
+                                                               ConfigurationManager.AppSettings("Programa"))
 
     ''' <summary>Under Mono, the first HttpContext turns the configuration over to ASP.NET's, which
     ''' needs a host; outside one the tests keep reading their own Tests.dll.config.</summary>
