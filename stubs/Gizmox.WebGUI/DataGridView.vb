@@ -13,13 +13,31 @@ Namespace Gizmox.WebGUI.Forms
 
         Public Sub New()
             Rows = New DataGridViewRowCollection(Me)
+            AllowUserToAddRows = True
         End Sub
 
         Public ReadOnly Property Columns As New DataGridViewColumnCollection
         Public ReadOnly Property Rows As DataGridViewRowCollection
         Public ReadOnly Property RowTemplate As New DataGridViewRow
         Public Property CurrentRow As DataGridViewRow
-        Public Property AllowUserToAddRows As Boolean = True
+
+        ''' <summary>While True, the rows end with the row for a new entry, which holds no data.</summary>
+        Public Property AllowUserToAddRows As Boolean
+            Get
+                Return Rows.NewRow IsNot Nothing
+            End Get
+            Set(value As Boolean)
+                If value = AllowUserToAddRows Then Return
+                If value Then
+                    Rows.NewRow = New DataGridViewRow()
+                    Rows.Add(Rows.NewRow)
+                Else
+                    Rows.Remove(Rows.NewRow)
+                    Rows.NewRow = Nothing
+                End If
+            End Set
+        End Property
+
         Public Property RowHeadersVisible As Boolean = True
         Public Property BackgroundColor As Color
         Public Property ColumnHeadersDefaultCellStyle As DataGridViewCellStyle
@@ -76,14 +94,16 @@ Namespace Gizmox.WebGUI.Forms
         Inherits System.Collections.ObjectModel.Collection(Of DataGridViewRow)
 
         Private ReadOnly grid As DataGridView
+        Friend NewRow As DataGridViewRow
 
         Friend Sub New(grid As DataGridView)
             Me.grid = grid
         End Sub
 
         Public Overloads Function Add(ParamArray values As Object()) As Integer
-            MyBase.Add(New DataGridViewRow With {.Values = values})
-            Return Count - 1
+            Dim index = If(NewRow Is Nothing, Count, Count - 1)
+            Insert(index, New DataGridViewRow With {.Values = values})
+            Return index
         End Function
 
         Protected Overrides Sub RemoveItem(index As Integer)
@@ -94,6 +114,7 @@ Namespace Gizmox.WebGUI.Forms
         Protected Overrides Sub ClearItems()
             grid.CurrentRow = Nothing
             MyBase.ClearItems()
+            If NewRow IsNot Nothing Then MyBase.InsertItem(0, NewRow)
         End Sub
     End Class
 
