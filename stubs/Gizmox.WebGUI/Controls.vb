@@ -38,7 +38,6 @@ Namespace Gizmox.WebGUI.Forms
         Public ReadOnly Property Controls As ControlCollection
         Public Property Parent As Control
         Public Property Enabled As Boolean = True
-        Public Property Visible As Boolean = True
         Public Property Location As Point
         Public Property Size As Size
         Public Property MaximumSize As Size

@@ -24,13 +24,11 @@ Namespace Gizmox.WebGUI.Forms
         None
         Top
         Bottom
-        Left
         Right
         Fill
     End Enum
 
     Public Enum FlatStyle
-        Standard
         Flat
     End Enum
 
@@ -41,16 +39,11 @@ Namespace Gizmox.WebGUI.Forms
 
     Public Enum FormBorderStyle
         None
-        FixedSingle
-        FixedDialog
-        Sizable
         FixedToolWindow
     End Enum
 
     Public Enum FormStartPosition
-        Manual
         CenterScreen
-        CenterParent
     End Enum
 
     Public Enum ScrollBars
@@ -59,7 +52,6 @@ Namespace Gizmox.WebGUI.Forms
     End Enum
 
     Public Enum DataGridViewContentAlignment
-        NotSet
         MiddleLeft
     End Enum
 
@@ -70,7 +62,6 @@ Namespace Gizmox.WebGUI.Forms
     End Enum
 
     Public Enum DataGridViewColumnHeadersHeightSizeMode
-        EnableResizing
         AutoSize
     End Enum
 
