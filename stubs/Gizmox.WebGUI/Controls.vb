@@ -31,12 +31,7 @@ Namespace Gizmox.WebGUI.Forms
         Public Event Click As EventHandler
         Public Event TextChanged As EventHandler
 
-        Public Sub New()
-            Controls = New ControlCollection(Me)
-        End Sub
-
-        Public ReadOnly Property Controls As ControlCollection
-        Public Property Parent As Control
+        Public ReadOnly Property Controls As New ControlCollection
         Public Property Enabled As Boolean = True
         Public Property Location As Point
         Public Property Size As Size
@@ -129,22 +124,6 @@ Namespace Gizmox.WebGUI.Forms
 
         Public Class ControlCollection
             Inherits System.Collections.ObjectModel.Collection(Of Control)
-
-            Private ReadOnly owner As Control
-
-            Public Sub New(owner As Control)
-                Me.owner = owner
-            End Sub
-
-            Protected Overrides Sub InsertItem(index As Integer, item As Control)
-                item.Parent = owner
-                MyBase.InsertItem(index, item)
-            End Sub
-
-            Protected Overrides Sub RemoveItem(index As Integer)
-                Me(index).Parent = Nothing
-                MyBase.RemoveItem(index)
-            End Sub
         End Class
     End Class
 

@@ -66,17 +66,13 @@ Namespace Gizmox.WebGUI.Forms
     End Enum
 
     Public Class Cursor
-        Public ReadOnly Property Name As String
-        Friend Sub New(name As String)
-            Me.Name = name
-        End Sub
     End Class
 
     Public NotInheritable Class Cursors
-        Public Shared ReadOnly Property Hand As New Cursor("Hand")
-        Public Shared ReadOnly Property Arrow As New Cursor("Arrow")
-        Public Shared ReadOnly Property [Default] As New Cursor("Default")
-        Public Shared ReadOnly Property WaitCursor As New Cursor("WaitCursor")
+        Public Shared ReadOnly Property Hand As New Cursor()
+        Public Shared ReadOnly Property Arrow As New Cursor()
+        Public Shared ReadOnly Property [Default] As New Cursor()
+        Public Shared ReadOnly Property WaitCursor As New Cursor()
     End Class
 
     Public Structure BorderColor
