@@ -12,7 +12,7 @@ Public Class EditorAspxBox
 
     ''' <summary>
     ''' Handles "message" events from the hosted page. CaixaAtiva selects the section that receives
-    ''' the text, and values other than 1 or 2 are ignored.
+    ''' the text, and values other than 1 or 2 are ignored. Other events go to the base box.
     ''' </summary>
     Protected Overrides Sub FireEvent(objEvent As Gizmox.WebGUI.Common.Interfaces.IEvent)
         If objEvent.Type = "message" Then
@@ -31,6 +31,8 @@ Public Class EditorAspxBox
                     Web.HttpContext.Current.Session("Mensagem2") = objEvent("messagetext")
                     If RefMenu.btGravar2.Enabled Then RefMenu.dirtyWarningSec2.IsInEditMode = True
             End Select
+        Else
+            MyBase.FireEvent(objEvent)
         End If
 
 

@@ -60,7 +60,7 @@ Partial Class VisualizarDestaqueLogin
         '
         Me.PnlFooter.Controls.Add(Me.lblInfoGalmelio)
         Me.PnlFooter.Controls.Add(Me.PbLogoGalmelio)
-        Me.PnlFooter.Dock = Gizmox.WebGUI.Forms.DockStyle.Right
+        Me.PnlFooter.Dock = Gizmox.WebGUI.Forms.DockStyle.Bottom
         Me.PnlFooter.ForeColor = System.Drawing.Color.DarkOrange
         Me.PnlFooter.Location = New System.Drawing.Point(0, 170)
         Me.PnlFooter.Name = "PnlFooter"

@@ -8,13 +8,22 @@ Partial Public Class WarningOnDirty
         If txt Is Nothing Then Exit Sub
         RemoveHandler txt.TextChanged, AddressOf PaintWarningControl
         AddHandler txt.TextChanged, AddressOf PaintWarningControl
-        If Not gWatchedCtrls.Contains(txt) Then gWatchedCtrls.Add(txt)
     End Sub
 
     Private Sub Disable()
         If gWatchedCtrls Is Nothing Then Exit Sub
         For Each ctrl As Control In gWatchedCtrls
-            RemoveHandler ctrl.TextChanged, AddressOf PaintWarningControl
+            Disable(ctrl)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A watched container loses the handlers of the controls at any depth inside it.
+    ''' </summary>
+    Private Sub Disable(ctrl As Control)
+        RemoveHandler ctrl.TextChanged, AddressOf PaintWarningControl
+        For Each c As Control In ctrl.Controls
+            Disable(c)
         Next
     End Sub
 

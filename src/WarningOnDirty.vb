@@ -94,10 +94,12 @@ Partial Public Class WarningOnDirty
 
     ''' <summary>
     ''' A control with no children is handled itself; a container only has its children walked.
+    ''' Either way the control joins the watched list.
     ''' </summary>
     Public Sub AddControlsToHandlerWhenDirty(ParamArray ctrl() As Control)
         If gWatchedCtrls Is Nothing Then gWatchedCtrls = New List(Of Control)
         For Each c As Control In ctrl
+            gWatchedCtrls.Add(c)
             If c.Controls.Count = 0 Then
                 SearchHandlersToSetIfDirty(c)
             Else

@@ -284,6 +284,29 @@ Public Class AdminTests
         Assert.InRange(i, v.IndexOf("GroupBoxDestaque1 ("), v.IndexOf("btApagaImg ("))
         Msg(p, 1, "<p>nova</p>")
         Assert.Equal("<p>nova</p>", HttpContext.Current.Session("Mensagem1"))
+        Dim cliques = 0
+        AddHandler CType(Application.Find(p, "APB_contentorMensagem1"), Control).Click, Sub() cliques += 1
+        Enviar(p, "APB_contentorMensagem1", "Click")
+        Assert.Equal(1, cliques)
+    End Sub
+
+    <Fact>
+    Public Sub J11_LimparLargaOContentorVigiadoESeusFilhos()
+        Dim aviso As New WarningOnDirty
+        Dim bt As New Button With {.CustomTemplate = "BtGravar"}
+        Dim caixa As New TextBox
+        Dim painel As New Panel
+        painel.Controls.Add(caixa)
+        aviso.SetWarningControl(bt)
+        aviso.SetControlsToHandlerWhenDirty(painel)
+        aviso.SetWarningsToEnableTo(True)
+        caixa.Text = "a"
+        Assert.Equal("BtGravar AlertGravar", bt.CustomTemplate)
+        aviso.IsInEditMode = False
+        aviso.ClearControlsToHandlerWhenDirty()
+        Assert.Empty(painel.Controls)
+        caixa.Text = "b"
+        Assert.Equal("BtGravar", bt.CustomTemplate)
     End Sub
 
     <Fact>

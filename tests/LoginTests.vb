@@ -41,6 +41,7 @@ Public Class LoginTests
         Assert.Contains("© " & Now.Year & " ", Linha(v, "lblInfoGalmelio"))
         Assert.Equal(Definida("CorFundo"), Cor(p, "VisualizarDestaqueLogin1"))
         Assert.Equal(Definida("CorFooter"), Cor(p, "PnlFooter"))
+        Assert.Equal(DockStyle.Bottom, CType(Application.Find(p, "PnlFooter"), Control).Dock)
         Enviar(p, "PbLogoGalmelio", "Click")
         Assert.Contains("[link] http://www.empresa.example/", Vista(p))
     End Sub
