@@ -291,6 +291,7 @@ Public Class MenuDestaques
     End Sub
 
     Private Sub Gravar2_Click(sender As Object, e As EventArgs) Handles btGravar2.Click
+        dirtyWarningSec2.SetWarningsToEnableTo(False)
         If HttpContext.Current.Session("Mensagem2") Is Nothing Then msg2 = ""
         Dim d As Destaques.Destaque
         Dim ms2 As String = If(HttpContext.Current.Session("Mensagem2") Is Nothing, "", HttpContext.Current.Session("Mensagem2").ToString)
@@ -309,6 +310,7 @@ Public Class MenuDestaques
         If Not d.Ativo Then MyMsg.YN("Deseja ativar o destaque criado?", AddressOf Ativa2, d)
         RefreshEditor(APB_contentorMensagem2, GroupBoxDestaque2)
         PreencheSeccao2()
+        dirtyWarningSec2.SetWarningsToEnableTo(True)
     End Sub
 
     ''' <summary>
@@ -325,11 +327,13 @@ Public Class MenuDestaques
     End Sub
 
     Private Sub Ativa2(ByVal i As Object)
+        dirtyWarningSec2.SetWarningsToEnableTo(False)
         Dim d As Destaques.Destaque = i
         vm.DesativaDestaque2()
         d.Ativo = True
         SerializeModelAndRaiseOnChanged()
         PreencheSeccao2()
+        dirtyWarningSec2.SetWarningsToEnableTo(True)
     End Sub
 
     ''' <summary>

@@ -150,7 +150,7 @@ Friend Class MyMsg
     End Sub
 
     Friend Shared Sub YN(body As String, showCloseButton As Boolean, yes As System.Action)
-        YN(body, "AVISO", False, yes, Nothing, W_WIDTH, W_HEIGHT)
+        YN(body, "AVISO", showCloseButton, yes, Nothing, W_WIDTH, W_HEIGHT)
     End Sub
 
     Friend Shared Sub YN(body As String, subject As String, yes As System.Action)
@@ -220,7 +220,7 @@ Friend Class MyMsg
     End Sub
 
     Friend Shared Sub YN(body As String, showCloseButton As Boolean, yes As Action(Of Object), yes_param As Object)
-        YN(body, "AVISO", False, yes, yes_param, Nothing, Nothing, W_WIDTH, W_HEIGHT)
+        YN(body, "AVISO", showCloseButton, yes, yes_param, Nothing, Nothing, W_WIDTH, W_HEIGHT)
     End Sub
 
     Friend Shared Sub YN(body As String, subject As String, yes As Action(Of Object), yes_param As Object)

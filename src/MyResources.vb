@@ -20,14 +20,16 @@ Friend Class MyResources
     End Function
 
     ''' <summary>
-    ''' Returns "" on any failure; the temp file is left for the caller to delete.
+    ''' Returns "" on any failure, after deleting a temp file that was already created.
     ''' </summary>
     Public Shared Function GetTempPath(ByVal file As Byte()) As String
+        Dim tempFile = ""
         Try
-            Dim tempFile = System.IO.Path.GetTempFileName()
+            tempFile = System.IO.Path.GetTempFileName()
             System.IO.File.WriteAllBytes(tempFile, file)
             Return tempFile
         Catch
+            If tempFile <> "" Then System.IO.File.Delete(tempFile)
             Return ""
         End Try
     End Function
