@@ -25,11 +25,11 @@ Public Class EditorAspxBox
                     Web.HttpContext.Current.Session("Mensagem1") = objEvent("messagetext")
                     ' The unsaved-changes warning is raised only while that section's save button
                     ' is enabled.
-                    If RefMenu.btGravar1.Enabled Then RefMenu.dirtyWarningSec1.IsInEditMode = True
+                    If uscMenu.btGravar1.Enabled Then uscMenu.dirtyWarningSec1.IsInEditMode = True
 
                 Case 2
                     Web.HttpContext.Current.Session("Mensagem2") = objEvent("messagetext")
-                    If RefMenu.btGravar2.Enabled Then RefMenu.dirtyWarningSec2.IsInEditMode = True
+                    If uscMenu.btGravar2.Enabled Then uscMenu.dirtyWarningSec2.IsInEditMode = True
             End Select
         Else
             MyBase.FireEvent(objEvent)

@@ -15,7 +15,7 @@ Public Class MenuDestaques
     Public Event ApagaImagem(ByVal key As String)
     Private ReadOnly Property SessaoDados As IDadosDestaques
         Get
-            Return Session("kjfgahsdgfsajdkfxxxxxDestaques")
+            Return Session(globaisx.SESSION_KEYDestaques)
         End Get
     End Property
     Private seccao1, seccao2, msg1, msg2, NomePrograma As String
@@ -51,9 +51,9 @@ Public Class MenuDestaques
         dirtyWarningSec1.SetOriginalWarningControlTemplate()
         dirtyWarningSec2.SetOriginalWarningControlTemplate()
         _onChanged = onChanged
-        ' This control is stored in the session under the same key that SessaoDados reads back.
-        ' Keep the two strings identical, or SessaoDados returns Nothing.
-        Me.Session("kjfgahsdgfsajdkfxxxxxDestaques") = Me
+        ' This control is stored in the session under the key that SessaoDados and the editor pages
+        ' read back.
+        Me.Session(globaisx.SESSION_KEYDestaques) = Me
 
         vm = New MenuDestaquesVM(anoletivo, programa, corFundo, corFooter, cnnImagens, cnnIdent, user)
         GroupBoxDestaque1.Text = vm.DaNomeSeccao1 + " (Título da secção esquerda do rodapé)"
@@ -456,10 +456,9 @@ Public Class MenuDestaques
 
         Dim dlg As OpenFileDialog = CType(sender, OpenFileDialog)
         Dim filePath = dlg.FileName
-        Dim fileName As String = ""
         ' Multiselect is off, so only the first posted file is read. Path.GetFileName removes any
         ' client folder from its name.
-        fileName &= Path.GetFileName(CType(dlg.Files(0), HttpPostedFileHandle).PostedFileName)
+        Dim fileName As String = Path.GetFileName(CType(dlg.Files(0), HttpPostedFileHandle).PostedFileName)
 
         ' Nothing is saved unless both the server path and the posted name are non-empty.
         If filePath <> "" And fileName <> "" Then

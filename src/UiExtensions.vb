@@ -34,10 +34,8 @@ Public Module UiExtensions
                 If d_ctrl.HasChildren Then DisposeChildren(d_ctrl)
                 ' One failing child is skipped so the rest still get disposed.
                 Try
-                    Dim newCtrl = CType(d_ctrl, Gizmox.WebGUI.Forms.Component)
-                    newCtrl.UnregisterClientAction()
-                    newCtrl.Dispose()
-                    d_ctrl = Nothing
+                    d_ctrl.UnregisterClientAction()
+                    d_ctrl.Dispose()
                 Catch
                 End Try
             Next
