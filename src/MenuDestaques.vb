@@ -19,7 +19,7 @@ Public Class MenuDestaques
         End Get
     End Property
     Private seccao1, seccao2, msg1, msg2, NomePrograma As String
-    Private bloqueia1, bloqueia2 As Boolean
+    Private _podeEditar1, _podeEditar2 As Boolean
     Private estaEditar1, estaEditar2 As Boolean
     Public dirtyWarningSec1, dirtyWarningSec2 As New WarningOnDirty
     Private conImagens As String
@@ -368,13 +368,13 @@ Public Class MenuDestaques
     Private Sub AtribuirEnables1(ByVal state As Boolean)
         TxtTituloSec1.Enabled = state
         btGravar1.Enabled = state
-        bloqueia1 = state
+        _podeEditar1 = state
     End Sub
 
     Private Sub AtribuirEnables2(ByVal state As Boolean)
         TxtTituloSec2.Enabled = state
         btGravar2.Enabled = state
-        bloqueia2 = state
+        _podeEditar2 = state
     End Sub
 
     Private Sub btNovoDestaque1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles btNovoDestaque1.LinkClicked
@@ -421,12 +421,12 @@ Public Class MenuDestaques
     End Property
 
     ''' <summary>
-    ''' This returns bloqueia1, which AtribuirEnables1 sets to True exactly when the title box and
-    ''' the save button are enabled.
+    ''' AtribuirEnables1 sets this to True exactly when the title box and the save button are
+    ''' enabled.
     ''' </summary>
     Public Property PodeEditar1 As Boolean Implements IDadosDestaques.PodeEditar1
         Get
-            Return bloqueia1
+            Return _podeEditar1
         End Get
         Set(value As Boolean)
 
@@ -435,7 +435,7 @@ Public Class MenuDestaques
 
     Public Property PodeEditar2 As Boolean Implements IDadosDestaques.PodeEditar2
         Get
-            Return bloqueia2
+            Return _podeEditar2
         End Get
         Set(value As Boolean)
 

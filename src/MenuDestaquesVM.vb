@@ -11,14 +11,14 @@ Public Class MenuDestaquesVM
     Dim objGlobal As CyvaTec.Destaques.SeccaoDeDestaquesDaAplicacao
     Dim key As String
     Dim CorGeral, CorBarra As Color
-    Dim s As FicheirosDB
+    Dim ficheiros As FicheirosDB
     Dim cnnImagens, username As String
 
     Sub New(anoLetivo As Integer, programa As String, corFundo As Color, corFooter As Color, cnnImagem As String, cnnIdent As String, user As String)
         ' Builds a key such as "P#Destaques#5" for programa "P" and year 5. The same key locates
         ' both the stored sections and the logo.
         key = GeraChave(anoLetivo, programa)
-        s = New FicheirosDB(cnnImagem)
+        ficheiros = New FicheirosDB(cnnImagem)
         username = user
         CorGeral = corFundo
         CorBarra = corFooter
@@ -33,11 +33,11 @@ Public Class MenuDestaquesVM
     End Sub
 
     Function VerificaSeTemImagemEscola() As Boolean
-        Return s.VerificaSeTemImagem(key)
+        Return ficheiros.VerificaSeTemImagem(key)
     End Function
 
     Sub ApagarImagem()
-        s.ApagarImagem(key)
+        ficheiros.ApagarImagem(key)
     End Sub
 
     Function GetDestaques() As Destaques.SeccaoDeDestaquesDaAplicacao
@@ -143,7 +143,7 @@ Public Class MenuDestaquesVM
     ''' Saves under the key argument, not the instance key.
     ''' </summary>
     Sub SendFileToSaveToDB(strFilePath As String, key As String)
-        s.SendFileToSaveToDB(strFilePath, key)
+        ficheiros.SendFileToSaveToDB(strFilePath, key)
     End Sub
 
     Function DaDestaqueAtivo1() As Destaques.Destaque
@@ -177,7 +177,7 @@ Public Class MenuDestaquesVM
     End Function
 
     Function GetLogoInDb() As Image
-        Return ByteToImage(s.Get(key))
+        Return ByteToImage(ficheiros.Get(key))
     End Function
 
     Private Function ByteToImage(b As Byte()) As Image

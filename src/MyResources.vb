@@ -3,9 +3,9 @@ Imports Gizmox.WebGUI.Common.Resources
 Imports InovarMais.Core.Extensions
 
 Friend Class MyResources
-    Private Shared ass As Assembly = Reflection.Assembly.GetExecutingAssembly
+    Private Shared resourceAssembly As Assembly = Reflection.Assembly.GetExecutingAssembly
     Private Shared Function GetHandle(ByVal file As String) As AssemblyResourceHandle
-        Return New AssemblyResourceHandle(ass, file)
+        Return New AssemblyResourceHandle(resourceAssembly, file)
     End Function
 
     ''' <summary>

@@ -55,22 +55,22 @@ Public Module UiExtensions
     End Function
 
     <Extension()>
-    Public Function IsBetween(ByVal int As Integer, ByVal min As Integer, ByVal max As Integer) As Boolean
+    Public Function IsBetween(ByVal value As Integer, ByVal min As Integer, ByVal max As Integer) As Boolean
         ' Both bounds are inclusive.
-        Return int >= min AndAlso int <= max
+        Return value >= min AndAlso value <= max
     End Function
     <Extension()>
-    Public Function IsBetween(ByVal int As Double, ByVal min As Double, ByVal max As Double) As Boolean
-        Return int >= min AndAlso int <= max
+    Public Function IsBetween(ByVal value As Double, ByVal min As Double, ByVal max As Double) As Boolean
+        Return value >= min AndAlso value <= max
     End Function
 
     <Extension()>
-    Public Function IsBetween(ByVal int As Long, ByVal min As Long, ByVal max As Long) As Boolean
-        Return int >= min AndAlso int <= max
+    Public Function IsBetween(ByVal value As Long, ByVal min As Long, ByVal max As Long) As Boolean
+        Return value >= min AndAlso value <= max
     End Function
     <Extension()>
-    Public Function IsBetween(ByVal int As Date, ByVal min As Date, ByVal max As Date) As Boolean
-        Return int >= min AndAlso int <= max
+    Public Function IsBetween(ByVal value As Date, ByVal min As Date, ByVal max As Date) As Boolean
+        Return value >= min AndAlso value <= max
     End Function
 
 End Module
