@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.Web
 Imports Gizmox.WebGUI.Forms
 
-''' <summary>The admin screen, MenuDestaques in its start form (J1 to J11).</summary>
+''' <summary>The admin screen, MenuDestaques in its start form.</summary>
 Public Class AdminTests
     Private Const Ativar As String = "Deseja ativar o destaque criado?"
 
@@ -56,7 +56,7 @@ Public Class AdminTests
     End Function
 
     <Fact>
-    Public Sub J1_AbreVazioEComSeccoesGuardadas()
+    Public Sub AbreVazioEComSeccoesGuardadas()
         Dim v = Vista(Abrir("Destaques"))
         Assert.Contains("image=white.jpg", Linha(v, "logo"))
         For Each c In {"TxtTituloSec1", "TxtTituloSec2", "btGravar1", "btGravar2"}
@@ -74,7 +74,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J2_CriaGravaEPerguntaSeAtiva()
+    Public Sub CriaGravaEPerguntaSeAtiva()
         Dim p = Semeado()
         Cria(p, 1, "Reunião", "<p>Sexta</p><BR>")
         Dim d = Guardado().DaListaDestaquesSeccao1.Last()
@@ -91,7 +91,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J2_Seccao2NaoDeixaInativoECortaSoUmBr()
+    Public Sub Seccao2NaoDeixaInativoECortaSoUmBr()
         Dim p = Semeado()
         Cria(p, 2, "F", "x<br><br>")
         Assert.Contains(Ativar, Vista(p))
@@ -105,7 +105,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J3_EditaNoLugar()
+    Public Sub EditaNoLugar()
         Dim p = Semeado()
         Clica(p, 1, 1, 1)
         Dim v = Vista(p)
@@ -126,7 +126,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J3_GravarDestaqueJaAtivoNaoPergunta()
+    Public Sub GravarDestaqueJaAtivoNaoPergunta()
         Dim p = Semeado()
         Clica(p, 1, 0, 1)
         Msg(p, 1, "<p>a2</p>")
@@ -138,7 +138,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J4_ApagaPerguntaSimRemoveNaoMantem()
+    Public Sub ApagaPerguntaSimRemoveNaoMantem()
         Dim p = Semeado()
         Clica(p, 1, 1, 4)
         Assert.Contains("Deseja apagar o destaque selecionado?", Linha(Vista(p), "txtMsg"))
@@ -153,7 +153,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J5_AtivarDeixaSoEssaOuNenhuma()
+    Public Sub AtivarDeixaSoEssaOuNenhuma()
         Dim p = Semeado()
         Clica(p, 1, 1, 2)
         Assert.Equal({"row 0: False | Avisos - A", "row 1: True | Avisos - B"}, Filas(Vista(p), "DGVSeccao1"))
@@ -166,7 +166,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J6_PrevisualizaComCaixaEEditorOuPelaLinha()
+    Public Sub PrevisualizaComCaixaEEditorOuPelaLinha()
         Dim p = Semeado()
         Clica(p, 1, 1, 1)
         Enviar(p, "TxtTituloSec1", "TextChanged", "Text", "Novo")
@@ -195,7 +195,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J7_RenomeiaSeccaoEGuarda()
+    Public Sub RenomeiaSeccaoEGuarda()
         Dim p = Semeado()
         Enviar(p, "LblLinkNomeSeccao1", "LinkClicked")
         Assert.Contains("(JNomeSeccao)", Vista(p))
@@ -211,7 +211,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J8_J9_GuardaEApagaImagem()
+    Public Sub GuardaEApagaImagem()
         Dim p = Abrir("Destaques")
         Enviar(p, "btAdicionaImg", "Click")
         Assert.Contains("(OpenFileDialog)", Vista(p))
@@ -230,7 +230,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J8_SemNomeDoFicheiroNaoGuarda()
+    Public Sub SemNomeDoFicheiroNaoGuarda()
         Dim p = Abrir("Destaques")
         Enviar(p, "btAdicionaImg", "Click")
         Dim f = IO.Path.GetTempFileName()
@@ -241,7 +241,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J11_EscreverMarcaEGravarRepoe()
+    Public Sub EscreverMarcaEGravarRepoe()
         Dim p = Abrir("Destaques")
         Enviar(p, "btNovoDestaque1", "LinkClicked")
         Enviar(p, "TxtTituloSec1", "TextChanged", "Text", "T")
@@ -252,7 +252,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J11_MensagemSoComGravarLigadoECaixaDesligadaOuAvisosDesligadosNaoMarcam()
+    Public Sub MensagemSoComGravarLigadoECaixaDesligadaOuAvisosDesligadosNaoMarcam()
         Dim p = Abrir("Destaques")
         Msg(p, 1, "m")
         Enviar(p, "TxtTituloSec1", "TextChanged", "Text", "T")
@@ -291,7 +291,7 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub J11_LimparLargaOContentorVigiadoESeusFilhos()
+    Public Sub LimparLargaOContentorVigiadoESeusFilhos()
         Dim aviso As New WarningOnDirty
         Dim bt As New Button With {.CustomTemplate = "BtGravar"}
         Dim caixa As New TextBox

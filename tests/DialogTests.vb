@@ -1,14 +1,14 @@
 Imports System.Threading
 Imports Gizmox.WebGUI.Forms
 
-''' <summary>The dialog helpers MyMsg, MyOwnMessageBox, JLegenda and MyYesOrNoMessageBox (J16 to J18).</summary>
+''' <summary>The dialog helpers MyMsg, MyOwnMessageBox, JLegenda and MyYesOrNoMessageBox.</summary>
 Public Class DialogTests
     Private Shared Function Texto(controlo As String) As String
         Return CType(Application.Find(Nothing, controlo), Control).Text
     End Function
 
     <Fact>
-    Public Sub J16_AvisoFechaNoOKEChamaFechado()
+    Public Sub AvisoFechaNoOKEChamaFechado()
         NovoPedido()
         Dim fechado = False
         MyMsg.W("Dados gravados.", Sub() fechado = True)
@@ -20,7 +20,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J16_MensagensArgumentosLinhasEFechoPorOutraVia()
+    Public Sub MensagensArgumentosLinhasEFechoPorOutraVia()
         NovoPedido()
         MyMsg.W(MyMsg.MyWarnings.ForamImportadosXRegistosComSucesso, "3")
         Assert.Equal("Foram importados 3 registo(s) com sucesso.", Texto("txtMsg"))
@@ -43,7 +43,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J17_LegendaMostraEFechaAoClicar()
+    Public Sub LegendaMostraEFechaAoClicar()
         NovoPedido()
         MyMsg.L("Dados gravados.")
         Assert.Equal("Dados gravados.", Texto("lblLegenda"))
@@ -52,7 +52,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J17_CurtaFechaSozinhaApos2sEOCliqueParaOTemporizador()
+    Public Sub CurtaFechaSozinhaApos2sEOCliqueParaOTemporizador()
         NovoPedido()
         Dim clicada = 0, sozinha = 0
         MyMsg.L("Clicada", Sub() clicada += 1, JLegenda.Time.Short)
@@ -70,7 +70,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J18_SimCorreSimComTituloEmMaiusculas()
+    Public Sub SimCorreSimComTituloEmMaiusculas()
         NovoPedido()
         Dim sim = 0, nao = 0
         MyMsg.YN("Apagar?", "confirmar", Sub() sim += 1, Sub() nao += 1)
@@ -82,7 +82,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J18_NaoArgumentosGuardadosEHandlersDesligados()
+    Public Sub NaoArgumentosGuardadosEHandlersDesligados()
         NovoPedido()
         Dim sim = 0, nao = 0
         MyMsg.YN("Apagar?", Sub() sim += 1, Sub() nao += 1)

@@ -3,10 +3,10 @@ Imports System.Web
 Imports Gizmox.WebGUI.Forms
 Imports InovarMais.Core.Extensions
 
-''' <summary>UiExtensions, MyResources, the manual (J10, J19, J20) and the copy of the active destaque.</summary>
+''' <summary>UiExtensions, MyResources, the manual and the copy of the active destaque.</summary>
 Public Class HelperTests
     <Fact>
-    Public Sub J19_GrelhaLimpaEUltimaLinha()
+    Public Sub GrelhaLimpaEUltimaLinha()
         Dim g As New DataGridView With {.AllowUserToAddRows = False}
         g.Rows.Add("a")
         g.Rows.Add("b")
@@ -18,7 +18,7 @@ Public Class HelperTests
     End Sub
 
     <Fact>
-    Public Sub J19_UltimaLinhaSaltaALinhaNova()
+    Public Sub UltimaLinhaSaltaALinhaNova()
         Dim g As New DataGridView With {.AllowUserToAddRows = True}
         g.Rows.Add("a")
         g.Rows.Add("b")
@@ -26,7 +26,7 @@ Public Class HelperTests
     End Sub
 
     <Fact>
-    Public Sub J19_ListaFilhosCliqueEIntervalo()
+    Public Sub ListaFilhosCliqueEIntervalo()
         Dim lv As New ListView
         lv.Items.Add("x")
         lv.ClearRows()
@@ -57,7 +57,7 @@ Public Class HelperTests
     End Sub
 
     <Fact>
-    Public Sub J20_ImagemEmbutidaEFicheiroTemporario()
+    Public Sub ImagemEmbutidaEFicheiroTemporario()
         Dim h = MyResources.GetImage(MyResourcesImages.white)
         Assert.Equal("white.jpg", h.Name)
         Dim b = h.GetBytes()
@@ -68,7 +68,7 @@ Public Class HelperTests
     End Sub
 
     <Fact>
-    Public Sub J20_TodosOsRecursosEFalhaDoTemporario()
+    Public Sub TodosOsRecursosEFalhaDoTemporario()
         For Each i As MyResourcesIcons In [Enum].GetValues(GetType(MyResourcesIcons))
             Assert.Equal(i.GetDescription(), MyResources.GetIcon(i).Name)
             Assert.NotEmpty(MyResources.GetIcon(i).GetBytes())
@@ -81,7 +81,7 @@ Public Class HelperTests
     End Sub
 
     <Fact>
-    Public Sub J10_ManualEnviadoComoPdf()
+    Public Sub ManualEnviadoComoPdf()
         Dim p = Abrir("Destaques")
         Enviar(p, "LinkLabelManual", "LinkClicked")
         Dim r = HttpContext.Current.Response

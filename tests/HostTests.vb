@@ -4,7 +4,7 @@ Imports System.Net.Http
 Imports System.Text.RegularExpressions
 
 ''' <summary>
-''' The editor pages over HTTP, against the host that the README starts (J12): the admin page and
+''' The editor pages over HTTP, against the host that the README starts: the admin page and
 ''' the editor page share one session.
 ''' </summary>
 Public Class HostTests
@@ -24,8 +24,8 @@ Public Class HostTests
     End Function
 
     <Fact>
-    Public Sub J12_PaginaDoEditorMostraAMensagemEGuardaAEditada()
-        Dim titulo = "J12 " & Guid.NewGuid().ToString("N").Substring(0, 8)
+    Public Sub PaginaDoEditorMostraAMensagemEGuardaAEditada()
+        Dim titulo = "Teste " & Guid.NewGuid().ToString("N").Substring(0, 8)
         cliente.GetStringAsync("Destaques.wgx").Wait()
         Enviar("control", "btNovoDestaque1", "event", "LinkClicked")
         Enviar("control", "TxtTituloSec1", "event", "TextChanged", "Text", titulo)

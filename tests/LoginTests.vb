@@ -2,7 +2,7 @@ Imports System.Configuration
 Imports System.Drawing
 Imports Gizmox.WebGUI.Forms
 
-''' <summary>The login page's footer and the stored entry image (J13 to J15).</summary>
+''' <summary>The login page's footer and the stored entry image.</summary>
 Public Class LoginTests
     Private Shared Function Definida(nome As String) As Color
         Return ColorTranslator.FromHtml(ConfigurationManager.AppSettings(nome))
@@ -25,7 +25,7 @@ Public Class LoginTests
     End Function
 
     <Fact>
-    Public Sub J13_RodapeMostraDestaqueAtivo()
+    Public Sub RodapeMostraDestaqueAtivo()
         Dim vm = NovoVM()
         vm.SetNomeSeccao1("Avisos")
         Dim d = vm.CriarDestaque("Avisos", "Reunião", "<p>Sexta</p>", 1)
@@ -47,7 +47,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J13_SoAtivosNoRodapeAPretoNoIE()
+    Public Sub SoAtivosNoRodapeAPretoNoIE()
         Dim vm = NovoVM()
         Dim lf = MenuDestaquesVM.MostraMensagemLogin(Configuracao.AnoLetivo, Configuracao.Programa, Color.Red, Color.Blue, Cnn, Cnn)
         Assert.False(lf.destaque1.Ativo Or lf.destaque2.Ativo)
@@ -72,7 +72,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J14_RodapePorDefeitoSemDestaqueAtivo()
+    Public Sub RodapePorDefeitoSemDestaqueAtivo()
         Dim vm = NovoVM()
         vm.CriarDestaque("Avisos", "Velho", "v", 1)
         Grava(vm)
@@ -88,7 +88,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub J15_ImagemDaEscolaGuardadaEDevolvida()
+    Public Sub ImagemDaEscolaGuardadaEDevolvida()
         Dim vm = NovoVM()
         Assert.False(vm.VerificaSeTemImagemEscola())
         Dim f = IO.Path.GetTempFileName()
